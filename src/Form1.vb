@@ -264,7 +264,9 @@ Public Class Form1
             If my2 < 40 Then my2 = 40
             If my2 > 690 Then my2 = 690
 
-            Cursor.Position = New Point(mx2, my2)
+            ' Set it only when the clamp moved the point: under Mono, setting it raises another
+            ' MouseMove even where the cursor already is.
+            If mx2 <> Cursor.Position.X Or my2 <> Cursor.Position.Y Then Cursor.Position = New Point(mx2, my2)
 
             PictureBox2.Location = New Point(x2 + mx2 - stx2, y2 + my2 - sty2)
 
