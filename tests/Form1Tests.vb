@@ -104,7 +104,6 @@ Public Class Form1Tests
     Public Sub PlayerWithNoSquarePasses()
         Using f = NewGame()
             Drop(f, 3, 5, 3, 6, 3, 7, 2, 7, 5, 3, 3, 8, 1, 8, 1, 6)
-            Assert.Equal(2, Read(f, "player"))
             ' Red has no square after yellow's 8th move, so yellow is to move again.
             Assert.Equal("8 4", Scores(f))
             Assert.Equal(2, Read(f, "player"))
