@@ -258,11 +258,12 @@ Public Class Form1
             rowx = Int((PictureBox2.Location.X - PictureBox1.Location.X + 30) / 80) + 1
             coly = Int((PictureBox2.Location.Y - PictureBox1.Location.Y + 30) / 80) + 1
 
-            ' Keep the cursor inside 220..980 by 40..690 so the disc stays near the board.
-            If mx2 < 220 Then mx2 = 220
-            If mx2 > 980 Then mx2 = 980
-            If my2 < 40 Then my2 = 40
-            If my2 > 690 Then my2 = 690
+            ' Keep the cursor inside 220..980 by 40..690 from the form's corner so the disc stays
+            ' near the board.
+            If mx2 < Me.Left + 220 Then mx2 = Me.Left + 220
+            If mx2 > Me.Left + 980 Then mx2 = Me.Left + 980
+            If my2 < Me.Top + 40 Then my2 = Me.Top + 40
+            If my2 > Me.Top + 690 Then my2 = Me.Top + 690
 
             ' Set it only when the clamp moved the point: under Mono, setting it raises another
             ' MouseMove even where the cursor already is.

@@ -49,6 +49,18 @@ Public Class Form1Tests
         Next
     End Sub
 
+    Private Shared Sub Drag(f As Form1, column As Integer, row As Integer)
+        Cursor.Position = f.Controls("PictureBox2").PointToScreen(New Point(39, 39))
+        Handle(f, "Form2_MouseDown")
+        ' The second move reads the square that the first one left the disc on.
+        Dim target = f.Controls("PictureBox1").PointToScreen(New Point(column * 80 - 77 + 39, row * 80 - 77 + 39))
+        For Each p In {target, target + New Size(2, 2)}
+            Cursor.Position = p
+            Handle(f, "Form2_MouseMove")
+        Next
+        Handle(f, "Form1_Mouseup")
+    End Sub
+
     Private Shared Sub AssertOpening(f As Form1)
         Assert.Equal(Opening, Rows(f, "brickwall"))
         Assert.Equal(RedOpeningHints, Rows(f, "playable"))
@@ -66,17 +78,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub DragOntoHintFlipsTrappedDiscs()
         Using f = NewGame()
-            Dim board = f.Controls("PictureBox1")
-            Dim disc = f.Controls("PictureBox2")
-            Cursor.Position = disc.PointToScreen(New Point(39, 39))
-            Handle(f, "Form2_MouseDown")
-            ' The second move reads the square that the first one left the disc on: (5,3).
-            Dim target = board.PointToScreen(New Point(5 * 80 - 77 + 39, 3 * 80 - 77 + 39))
-            For Each p In {target, target + New Size(2, 2)}
-                Cursor.Position = p
-                Handle(f, "Form2_MouseMove")
-            Next
-            Handle(f, "Form1_Mouseup")
+            Drag(f, 5, 3)
             Assert.Equal("00000000/00000000/00001000/00011000/00021000/00000000/00000000/00000000", Rows(f, "brickwall"))
             Assert.Equal("4 1", Scores(f))
             Assert.Equal(2, Read(f, "player"))
@@ -86,6 +88,12 @@ Public Class Form1Tests
             Drop(f, 4, 3, 3, 3)
             Assert.Equal("00000000/00000000/00111000/00011000/00021000/00000000/00000000/00000000", Rows(f, "brickwall"))
             Assert.Equal("6 1", Scores(f))
+
+            ' With the form away from the screen's corner, yellow's drag onto (6,5) flips (5,5).
+            f.Location = New Point(400, 350)
+            Application.DoEvents()
+            Drag(f, 6, 5)
+            Assert.Equal("00000000/00000000/00111000/00011000/00022200/00000000/00000000/00000000", Rows(f, "brickwall"))
         End Using
     End Sub
 
