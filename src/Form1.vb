@@ -231,7 +231,8 @@ Public Class Form1
 
         TextBox1.Text = score1
         TextBox2.Text = score2
-
+        g1.Dispose()
+        g.Dispose()
 
     End Sub
     ''' <summary>
@@ -372,7 +373,7 @@ Public Class Form1
         End If
 
         setplayable()
-
+        g.Dispose()
 
     End Sub
     ''' <summary>
@@ -470,7 +471,7 @@ Public Class Form1
             ' Blocks the UI thread for two seconds before checking the other player.
             Thread.Sleep(2000)
         End While
-
+        g.Dispose()
 
     End Sub
 End Class
