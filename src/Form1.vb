@@ -468,7 +468,9 @@ Public Class Form1
 
             player = player + 1
             If player > 2 Then player = 1
-            ' Blocks the UI thread for two seconds before checking the other player.
+            ' Shows the pass notice, then blocks the UI thread for two seconds before checking the
+            ' other player.
+            Application.DoEvents()
             Thread.Sleep(2000)
         End While
         g.Dispose()
