@@ -156,7 +156,7 @@ Public Class Form1
         Loop While resetBoard
 
     End Sub
-    Private Sub Form1_Mouseup(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseUp
+    Private Sub PictureBox2_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseUp
 
         md2 = False
         Me.Cursor = Cursors.Arrow
@@ -239,7 +239,7 @@ Public Class Form1
     ''' Store the start position of the box and the cursor, so MouseMove can move the box by the
     ''' cursor's offset.
     ''' </summary>
-    Private Sub Form2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
+    Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
 
         md2 = True
         x2 = PictureBox2.Location.X
@@ -248,7 +248,7 @@ Public Class Form1
         sty2 = Cursor.Position.Y
         Me.Cursor = Cursors.Hand
     End Sub
-    Private Sub Form2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
+    Private Sub PictureBox2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
         If md2 = True Then
 
             mx2 = Cursor.Position.X

@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Plays real games through Form1 as the program joins it: the form is shown and painted, and a
-''' drop goes through Form1_Mouseup with rowx and coly set as Form2_MouseMove leaves them. Boards
-''' read as rows 1 to 8 joined by "/", one digit a square from column 1 to 8.
+''' drop goes through PictureBox2_MouseUp with rowx and coly set as PictureBox2_MouseMove leaves
+''' them. Boards read as rows 1 to 8 joined by "/", one digit a square from column 1 to 8.
 ''' </summary>
 Public Class Form1Tests
 
@@ -45,20 +45,20 @@ Public Class Form1Tests
         For s = 0 To squares.Length - 1 Step 2
             GetType(Form1).GetField("rowx", Hidden).SetValue(f, squares(s))
             GetType(Form1).GetField("coly", Hidden).SetValue(f, squares(s + 1))
-            Handle(f, "Form1_Mouseup")
+            Handle(f, "PictureBox2_MouseUp")
         Next
     End Sub
 
     Private Shared Sub Drag(f As Form1, column As Integer, row As Integer)
         Cursor.Position = f.Controls("PictureBox2").PointToScreen(New Point(39, 39))
-        Handle(f, "Form2_MouseDown")
+        Handle(f, "PictureBox2_MouseDown")
         ' The second move reads the square that the first one left the disc on.
         Dim target = f.Controls("PictureBox1").PointToScreen(New Point(column * 80 - 77 + 39, row * 80 - 77 + 39))
         For Each p In {target, target + New Size(2, 2)}
             Cursor.Position = p
-            Handle(f, "Form2_MouseMove")
+            Handle(f, "PictureBox2_MouseMove")
         Next
-        Handle(f, "Form1_Mouseup")
+        Handle(f, "PictureBox2_MouseUp")
     End Sub
 
     Private Shared Sub AssertOpening(f As Form1)
