@@ -33,10 +33,6 @@ Public Class Form1
         ' The board is reset on the first paint only. Later paints keep the game unless it has
         ' ended.
         Dim resetBoard As Boolean = (started = False)
-        If started = False Then
-            Dim g1 As Graphics = PictureBox1.CreateGraphics
-            Dim g2 As Graphics = PictureBox2.CreateGraphics
-        End If
 
         Do
             If resetBoard Then
@@ -160,7 +156,6 @@ Public Class Form1
 
         md2 = False
         Me.Cursor = Cursors.Arrow
-        Dim g1 As Graphics = PictureBox1.CreateGraphics
         Dim g As Graphics = Graphics.FromImage(bmp6)
         bmp3 = My.Resources.brick884
         bmp9 = My.Resources.brick889
@@ -231,7 +226,6 @@ Public Class Form1
 
         TextBox1.Text = score1
         TextBox2.Text = score2
-        g1.Dispose()
         g.Dispose()
 
     End Sub
